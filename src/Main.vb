@@ -5,10 +5,14 @@ Module Main
     Dim sTenDataBase As String = "KeToan"
     <STAThread()> _
     Public Sub Main()
-        ' Any error in ChangeSystemInfo ends it silently, possibly leaving no file or a partial
-        ' one.
+        ' Any error in ChangeSystemInfo ends it, possibly leaving no file or a partial one; it is
+        ' shown and the exit code is 1.
         On Error Resume Next
         ChangeSystemInfo()
+        If Err.Number <> 0 Then
+            Environment.ExitCode = 1
+            MsgBox(Err.Description, MsgBoxStyle.Critical)
+        End If
     End Sub
 
     Private Sub ChangeSystemInfo()
